@@ -163,7 +163,7 @@ namespace vc_demo {
 			// The byte count is the string length, CR included. For example, "*IDN?" with CR
 			// checked sends 6 bytes. This count is right only while each character maps to one
 			// ANSI byte.
-			Module1.Send(Module1.bo,Module1.bl,tResultArray,sCommand.Length, Module1.NLend);
+			Module1.Send(Module1.bo,Module1.bl,tResultArray,sCommand.Length, EOTMode);
 			// The buffer is freed before the status is read, because the status word holds the
 			// result of the send, not of the free.
 			System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer_ptr);
@@ -198,6 +198,108 @@ namespace vc_demo {
 				else {
 					this.txtResults.Text = "Send String => " + sCommand;
 				}
+			}
+		}
+		private unsafe void cmdInitialize_Click(System.Object sender, System.EventArgs e) {
+			Module1.bo = 0;
+			Module1.SendIFC(Module1.bo);
+			if ((int)(*Module1.__imp_ibsta & Module1.ERR) != 0) {
+				gpiberr("Initialize error");
+			}
+			else {
+				this.txtError.Visible = false;
+				this.txtResults.Text = "Board GPIB0 initialized, Interface Clear sent";
+				this.cmdSet.Enabled = true;
+				this.cmdIFC.Enabled = true;
+				this.cmdFindLstn.Enabled = true;
+			}
+		}
+		private void cmdSet_Click(System.Object sender, System.EventArgs e) {
+			int address;
+			if (!int.TryParse(this.txtAddr.Text.Trim(), out address) || address < 0 || address > 30) {
+				this.txtResults.Text = "Enter a device address from 0 to 30";
+				return;
+			}
+			Module1.bl = (short)address;
+			Module1.bk = address;
+			this.txtResults.Text = "Device address set to " + Module1.bk;
+			this.cmdSend.Enabled = true;
+			this.cmdRead.Enabled = true;
+			this.cmdSpoll.Enabled = true;
+			this.cmdDevClr.Enabled = true;
+			this.cmdTrig.Enabled = true;
+			this.cmdRST.Enabled = true;
+			this.cmdCLS.Enabled = true;
+		}
+		private unsafe void cmdRead_Click(System.Object sender, System.EventArgs e) {
+			sbyte* reply = stackalloc sbyte[256];
+			Module1.Receive(Module1.bo, Module1.bl, reply, 256, Module1.STOPend);
+			if ((int)(*Module1.__imp_ibsta & Module1.ERR) != 0) {
+				gpiberr("Read error");
+			}
+			else {
+				this.txtError.Visible = false;
+				this.txtResults.Text = new string(reply, 0, *Module1.__imp_ibcntl).TrimEnd('\r', '\n');
+			}
+		}
+		private unsafe void cmdSpoll_Click(System.Object sender, System.EventArgs e) {
+			short response = 0;
+			Module1.ReadStatusByte(Module1.bo, Module1.bl, &response);
+			if ((int)(*Module1.__imp_ibsta & Module1.ERR) != 0) {
+				gpiberr("Serial Poll error");
+			}
+			else {
+				this.txtError.Visible = false;
+				this.txtResults.Text = "Serial poll response for device " + Module1.bk + " = " + response;
+			}
+		}
+		private unsafe void cmdFindLstn_Click(System.Object sender, System.EventArgs e) {
+			short[] addresses = new short[31];
+			short[] listeners = new short[31];
+			for (int i = 0; i < 30; i++) {
+				addresses[i] = (short)(i + 1);
+			}
+			addresses[30] = -1;
+			Module1.FindLstn(Module1.bo, addresses, listeners, 31);
+			if ((int)(*Module1.__imp_ibsta & Module1.ERR) != 0) {
+				gpiberr("FindLstn error");
+				return;
+			}
+			this.txtError.Visible = false;
+			if (*Module1.__imp_ibcntl == 0) {
+				this.txtResults.Text = "No listeners found";
+				return;
+			}
+			// A listener at a secondary address is shown as primary*100 + secondary, 502 for 5, 2.
+			string found = "";
+			for (int i = 0; i < *Module1.__imp_ibcntl; i++) {
+				int sad = listeners[i] >> 8;
+				found = found + " " + (sad == 0 ? listeners[i] : (listeners[i] & 0xFF) * 100 + sad - 96);
+			}
+			this.txtResults.Text = "Listeners found at:" + found;
+		}
+		private void cmdRST_Click(System.Object sender, System.EventArgs e) {
+			SendMessage("*RST");
+		}
+		private void cmdCLS_Click(System.Object sender, System.EventArgs e) {
+			SendMessage("*CLS");
+		}
+		/// <summary>
+		/// Sends a command with the CR choice and the end mode that cmdSend_Click uses.
+		/// </summary>
+		private unsafe void SendMessage(string sCommand) {
+			if (this.ckCR.Checked) {
+				sCommand = sCommand + '\r';
+			}
+			IntPtr buffer_ptr = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(sCommand);
+			Module1.Send(Module1.bo, Module1.bl, (sbyte*)buffer_ptr.ToPointer(), sCommand.Length, this.ckLF.Checked ? Module1.NLend : Module1.DABend);
+			System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer_ptr);
+			if ((int)(*Module1.__imp_ibsta & Module1.ERR) != 0) {
+				gpiberr("Send error");
+			}
+			else {
+				this.txtError.Visible = false;
+				this.txtResults.Text = sCommand.TrimEnd('\r') + " sent to device " + Module1.bk;
 			}
 		}
 		/// <summary>
