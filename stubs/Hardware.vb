@@ -79,6 +79,7 @@ End Class
 
 Friend Module Hardware
     Private LoadedDir As String
+    Private LoadedTime As Date
     Public ReadOnly Cards As New List(Of Controller)
     Public ReadOnly Boards(15) As Ud
     ''' <summary>Device descriptors by ud - 16; Nothing once taken offline.</summary>
@@ -86,12 +87,14 @@ Friend Module Hardware
 
     ''' <summary>
     ''' Reads hardware.txt again, with fresh instruments and no open boards, when GPIBDIR names
-    ''' another folder than last time.
+    ''' another folder than last time or the file has changed since it was last read.
     ''' </summary>
     Public Sub Attach()
         Dim dir As String = Environment.GetEnvironmentVariable("GPIBDIR")
-        If dir = LoadedDir Then Return
+        Dim time As Date = If(dir = "", Nothing, File.GetLastWriteTimeUtc(Path.Combine(dir, "hardware.txt")))
+        If dir = LoadedDir AndAlso time = LoadedTime Then Return
         LoadedDir = dir
+        LoadedTime = time
         Cards.Clear()
         Devices.Clear()
         Array.Clear(Boards, 0, 16)

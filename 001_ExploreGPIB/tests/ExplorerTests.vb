@@ -46,10 +46,11 @@ Public Class ExplorerTests
     <Fact>
     Public Sub RefreshTreeRescansAndRedraws()
         Dim form As frm1Explore = Explorer()
-        form.treeGPIB.Nodes.Clear()
+        Dim hardware As String = Path.Combine(Dir, "hardware.txt")
+        File.WriteAllText(hardware, File.ReadAllText(hardware).Replace("488-LPCI 0", "15 Acme,NEW-1,1,1" & vbLf & "488-LPCI 0"))
         form.cmdScan.PerformClick()
         Assert.Equal({"GPIB0", "GPIB1", "GPIB2"}, Texts(form.treeGPIB.Nodes(0).Nodes))
-        Assert.Equal({"INST0, Addr  7", "INST1, Addr  14"}, Texts(Node(form, "GPIB1").Nodes))
+        Assert.Equal({"INST0, Addr  7", "INST1, Addr  14", "INST2, Addr  15"}, Texts(Node(form, "GPIB1").Nodes))
     End Sub
 
     <Fact>
