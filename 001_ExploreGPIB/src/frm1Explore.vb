@@ -95,7 +95,7 @@ st:
                         ' A device counts only when the call returns 1 and Sn no longer equals the
                         ' blank it was set to. The blank compared must stay the same as the one
                         ' assigned just above.
-                        If (result = 1) And (Sn <> "      ") Then
+                        If (result = 1) And (Sn <> "      ") And (BD <= 15) Then
                             GPIBCtlrArr(BD, 0) = "488-USB1"
                             GPIBCtlrArr(BD, 1) = Sn
                             GPIBCtlrArr(BD, 2) = 1 ' USB Controllers can be found automatically
@@ -115,7 +115,8 @@ st:
                             End If
                             BD = BD + 1
                             ' BD past 15 means all 16 slots are used. OK clears the slots and
-                            ' restarts every check from st; Cancel carries on searching.
+                            ' restarts every check from st; Cancel carries on searching, but no
+                            ' further controller is added.
                             If BD > 15 Then   'file already has 16 controllers on it. Ask user what to do to compact it
                                 Dim popup = MessageBox.Show("GPIB.ini file is full and needs compacting.  Okay to clear and reload the file?", "GPIB.INI file full", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
                                 If popup = DialogResult.OK Then
@@ -129,7 +130,7 @@ st:
                     For y As Integer = 0 To 15
                         Sn = "      "
                         result = USB2FindDev32(y, Sn)
-                        If (result = 1) And (Sn <> "      ") Then
+                        If (result = 1) And (Sn <> "      ") And (BD <= 15) Then
                             GPIBCtlrArr(BD, 0) = "488-USB2"
                             GPIBCtlrArr(BD, 1) = Sn
                             GPIBCtlrArr(BD, 2) = 1 ' USB Controllers can be found automatically
@@ -159,7 +160,7 @@ st:
                     For y As Integer = 0 To 15
                         Sn = "      "
                         result = LPCIFindDev32(y, Sn)
-                        If (result = 1) And (Sn <> "      ") Then
+                        If (result = 1) And (Sn <> "      ") And (BD <= 15) Then
                             GPIBCtlrArr(BD, 0) = "488-LPCI"
                             GPIBCtlrArr(BD, 1) = Sn
                             GPIBCtlrArr(BD, 2) = 1 ' LPCI Controllers can be found automatically
@@ -292,7 +293,7 @@ Sys:
             If (err = 1) And (Sn <> "       ") Then
                 model = "488-USB1"
                 CardSn = Sn
-                FileSn = "      "
+                FileSn = "       "
                 ' This is set for every card that answers, whether or not it is already in the
                 ' file. The callers' no-controller message therefore appears only when no card
                 ' answers at all.
@@ -314,11 +315,9 @@ Sys:
                 If (FoundCtlrFlg = 1) And (FoundinList = False) Then 'Ask user if they want to add this found but not configured controller
                     If RebuildFlg = 0 Then 'If clearing the GPIB.ini don't ask to add controllers
                         Dim popup = MessageBox.Show("Do you want to add it?", "Found New USB GPIB Ctlr not in the Configuration File", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Error)
-                        ' Any answer but Yes jumps to Done and ends the whole scan. Controllers
-                        ' later in the USB1, USB2, LPCI order are then neither matched nor marked
-                        ' active.
+                        ' Any answer but Yes leaves this controller out and goes on with the next.
                         If popup <> DialogResult.Yes Then
-                            GoTo Done
+                            Continue For
                         End If
                     End If
                     For j As Integer = 0 To 15
@@ -380,7 +379,7 @@ Sys:
                     If RebuildFlg = 0 Then 'If clearing the GPIB.ini don't ask to add controllers
                         Dim popup = MessageBox.Show("Do you want to add it?", "Found New USB2 GPIB Ctlr not in the Configuration File", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Error)
                         If popup <> DialogResult.Yes Then
-                            GoTo Done
+                            Continue For
                         End If
                     End If
                     For j As Integer = 0 To 15
@@ -437,7 +436,7 @@ Sys:
                     If RebuildFlg = 0 Then 'If clearing the GPIB.ini don't ask to add controllers
                         Dim popup = MessageBox.Show("Do you want to add it?", "Found New LPCI GPIB Ctlr not in the Configuration File", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Error)
                         If popup <> DialogResult.Yes Then
-                            GoTo Done
+                            Continue For
                         End If
                     End If
                     For J As Integer = 0 To 15
@@ -479,10 +478,10 @@ Rebuild:
             RebuildFlg = 2 'After writing Ctlr info into a cleared GPIB.INI, set the
             GoTo Sys
         End If
-' RebuildFlg 2 marks a finished rebuild and is reset to 0 so later scans ask again. A value of 1
-' is left as it is.
+' A finished rebuild (2, or 1 when the constructor cleared the file) is reset to 0 so later scans
+' ask again.
 Done:
-        If RebuildFlg = 2 Then
+        If RebuildFlg <> 0 Then
             RebuildFlg = 0
         End If
     End Sub

@@ -320,7 +320,8 @@ EndCmd:
         addrlist(30) = -1
         Call FindLstn(BD, addrlist, Devlist, MAX_DEVS)
         If (ibsta And &H8000) Then
-            If (iberr And -1) Or (iberr And -1) Then
+            ' ETAB (20), a list too short for every listener, still gives a usable count.
+            If iberr = 20 Then
             Else
                 Call gpiberr("FindLstn error")
                 txtError.Text = RetMsg
@@ -347,6 +348,7 @@ EndCmd:
                     FoundFlg = 1
                 End If
             Else
+                sad = Devlist(temp1st)
                 devicelist = devicelist & Str(Devlist(temp1st)) & " "
                 Devpslist(temp1st) = Devlist(temp1st)
                 If temp1st = 0 Then
@@ -371,6 +373,7 @@ EndCmd:
                 txtResults.Text = txtResults.Text & NL & "Multiple devices found! Enter correct device address and press SET button."
             Case 1
                 txtResults.Text = "FindLstn: Found" & Str(ibcnt) & " device at address = " & devicelist
+                If ud Then Call ibonl(ud, 0)
                 ud = ibdev(BD, sad, pad, vtmo, 1, eos, ud)
             Case 0
                 Beep()
@@ -379,7 +382,7 @@ EndCmd:
                 founddev = 0
             Case Else
                 Beep()
-                txtResults.Text = "FindLstn: Undetermined results - GPIB32Funcs.ibcnt = " = Str(ibcnt)
+                txtResults.Text = "FindLstn: Undetermined results - GPIB32Funcs.ibcnt = " & Str(ibcnt)
                 FoundFlg = 0
                 founddev = 0
         End Select
@@ -1217,7 +1220,7 @@ Endtick:
             txtError.Visible = True
         Else
             If FoundFlg = 1 Then
-                ibconfig(ud, 24, vtmo)
+                ibconfig(ud, 3, vtmo)
             End If
         End If
         GPIBSignals()

@@ -44,6 +44,29 @@ Public Class ExplorerTests
     End Sub
 
     <Fact>
+    Public Sub FirstStartKeepsSixteenControllersWhenTheFullFileIsKept()
+        Dim hardware As String = Path.Combine(Dir, "hardware.txt")
+        File.WriteAllText(hardware, String.Concat(Enumerable.Range(1, 16).Select(Function(i) "488-USB1 " & i & " UA" & i & vbLf)) & File.ReadAllText(hardware))
+        Dim captions As List(Of String) = Answer("Cancel")
+        Dim form As frm1Explore = Explorer()
+        Assert.Equal({"GPIB.INI file full"}, captions)
+        Assert.Equal(Enumerable.Range(0, 16).Select(Function(i) "GPIB" & i), Texts(form.treeGPIB.Nodes(0).Nodes))
+    End Sub
+
+    <Fact>
+    Public Sub DecliningANewControllerStillMatchesTheOthers()
+        AccessFuncs.Ibcreate()
+        AccessFuncs.Ibname(1, 0, 1, "GPIB0")
+        AccessFuncs.IbSn(0, 1, "LPC042")
+        AccessFuncs.Ibsave()
+        Dim captions As List(Of String) = Answer("No", "Yes")
+        Dim form As frm1Explore = Explorer()
+        Assert.Equal({"Found New USB GPIB Ctlr not in the Configuration File", "Found New USB2 GPIB Ctlr not in the Configuration File"}, captions)
+        Assert.Equal({"GPIB0", "GPIB1"}, Texts(form.treeGPIB.Nodes(0).Nodes))
+        Assert.Equal({"INST0, Addr  7", "INST1, Addr  14"}, Texts(Node(form, "GPIB1").Nodes))
+    End Sub
+
+    <Fact>
     Public Sub RefreshTreeRescansAndRedraws()
         Dim form As frm1Explore = Explorer()
         Dim hardware As String = Path.Combine(Dir, "hardware.txt")

@@ -18,7 +18,10 @@ Public MustInherit Class Harness
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
     End Sub
 
+    Private ReadOnly Boxes As New Timer With {.Interval = 100}
+
     Public Sub Dispose() Implements IDisposable.Dispose
+        Boxes.Dispose()
         With Global.ExploreGPIB.My.MyProject.Forms
             .frm2Ctlr = Nothing
             .frm3GPIBkybd = Nothing
@@ -61,6 +64,23 @@ Public MustInherit Class Harness
             Threading.Thread.Sleep(20)
         Loop
     End Sub
+
+    ''' <summary>
+    ''' Answers each message box that opens with the next button text in replies and keeps its
+    ''' caption; a box past the last reply, or without that button, is closed.
+    ''' </summary>
+    Friend Function Answer(ByVal ParamArray replies() As String) As List(Of String)
+        Dim captions As New List(Of String)
+        AddHandler Boxes.Tick, Sub()
+                                   For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToArray()
+                                       captions.Add(box.Text)
+                                       Dim reply As Button = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) captions.Count <= replies.Length AndAlso b.Text = replies(captions.Count - 1))
+                                       If reply Is Nothing Then box.Close() Else reply.PerformClick()
+                                   Next
+                               End Sub
+        Boxes.Start()
+        Return captions
+    End Function
 
     ''' <summary>Runs answer once the modal dialog that click opens is up.</summary>
     Friend Shared Sub WhileModal(ByVal click As Button, ByVal answer As Action(Of frm2Ctlr))
