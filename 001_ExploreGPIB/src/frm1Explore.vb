@@ -265,7 +265,6 @@ st:
         RefreshTree()
     End Sub
     Private Sub RefreshGPIBArray()
-        Dim BDTemp As Integer
         Dim FoundinList As Integer
         Dim BDName As String
 Sys:
@@ -274,7 +273,6 @@ Sys:
         System.Array.Clear(GPIBCtlrArr, 0, 16 * 3)  'clear the Array
         FoundCtlrFlg = False
         FoundinList = 0
-        BDTemp = 0
         txtProperties.Text = ""
         For I As Integer = 0 To 15
             ' Every slot's active flag (key 1000) is cleared first, so only controllers found now
@@ -581,7 +579,6 @@ Done:
     ''' </summary>
     Private Sub InitCtlr(ByVal Name As String, ByVal BD As Integer)
         Dim timeout As Integer
-        BD = BD
         ' The text is cleared first so an old error does not make a good initialization look
         ' failed.
         txtError.Text = ""
@@ -644,7 +641,6 @@ Done:
                 addrlist(i) = i + 1
             Next
         End If
-        addrlist(29) = addrlist(29)
         ' -1 ends the list passed to FindLstn.
         addrlist(30) = -1
         ' Call general find listeners routine

@@ -842,7 +842,6 @@ EndTrig:
 	Private Sub Form1_Load(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MyBase.Load
         'This routine initializes the GPIB Communication controller and
         'interface
-        Dim temp3st As Short
         ' Every bus button stays disabled until initialisation finishes. Any failure jumps to
         ' EndTrig and leaves them disabled.
         cmdSetCtlr.Enabled = False
@@ -871,20 +870,16 @@ EndTrig:
         txtError.Text = ""
         txtResults.Text = ""
         combCmd.Text = ""
-        Dim InpFilename As String
-        InpFilename = "GPIB"
         OutFlag = 0
 
         FoundFlg = 0
         Devlist(0) = -1
         bddev = BD
-        addr = addr
         psaddr = frm1Explore.psaddr
         Device = frm1Explore.psaddr
         txtAddr.Text = frm1Explore.psaddr
         frmCtlrAddr.Text = "GPIB" & Str(BD) & " Address"
 
-        dev = dev
         eos = 10
         txtCtlrAddr.Text = "0"
         Testnum = 100
@@ -910,7 +905,6 @@ EndTrig:
         lblNRFD.Enabled = False
         lblNDAC.Enabled = False
         lblDAV.Enabled = False
-        temp3st = 0
         IDNTestFlg = 0
         CMDloopFlg = 0
         combCmd.Items.Insert(0, "*esr?")
