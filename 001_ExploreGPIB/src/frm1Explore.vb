@@ -27,7 +27,7 @@ Partial Friend Class frm1Explore
     ''' <summary>
     ''' This holds 100 spaces and serves as the reply buffer in cmdQuery.
     ''' </summary>
-    Dim SPACE80S As String = Space(100)
+    Dim SPACE100S As String = Space(100)
     ''' <summary>
     ''' There is one row per slot and GPIBn name. Column 0 holds the model, column 1 the serial, and
     ''' column 2 is set to 1 when the controller is present.
@@ -35,7 +35,7 @@ Partial Friend Class frm1Explore
     Dim GPIBCtlrArr As System.Array = System.Array.CreateInstance(GetType(Object), 16, 3)
     Dim FoundCtlrFlg As Integer
     Dim DefaultFuncs(20) As Integer
-    Dim M_USB1_Defaults(20) As Integer
+    Dim DefaultValues(20) As Integer
     Dim CardSn As String
     Dim FileSn As String
     Public treevalue As Object
@@ -622,8 +622,8 @@ Done:
         Dim TempStr As String : TempStr = ""
         Dim i As Short
         Dim PriAdr As Short
-        Dim Rept As Short
         Dim Sadd As Short
+        Dim Padd As Short
         Dim NADDRS As Short = 32
         founddev = 0
         GPIB32Funcs.ibask(bud, &H1, pad) 'Find GPIB Address of GPIB Controller
@@ -665,12 +665,12 @@ Done:
                 ' Codes up to &H6000 are plain primary addresses and are stored unchanged.
                 If Devlist(i) > &H6000 Then
                     ' "PAD 128-255":
-                    Rept = Int(Devlist(i) / &H100) 'Extract the MSBs
-                    Sadd = Devlist(i) - (Rept * &H100)
+                    Sadd = Int(Devlist(i) / &H100) 'Extract the MSBs
+                    Padd = Devlist(i) - (Sadd * &H100)
                     ' Listener codes above &H6000 carry a secondary address. The high byte minus
                     ' 96 becomes the low two digits and the low byte becomes the hundreds.
-                    ' Example: &H6405 gives Rept 100 and Sadd 5, so PriAdr = 5*100 + 4 = 504.
-                    PriAdr = Sadd * 100 + (Rept - 96)
+                    ' Example: &H6405 gives Sadd 100 and Padd 5, so PriAdr = 5*100 + 4 = 504.
+                    PriAdr = Padd * 100 + (Sadd - 96)
                     TempStr = TempStr & Str(PriAdr) & " "
                     Devpslist(i) = PriAdr 'put the addresses back into an array
                     If i = 0 Then 'Need to determine if the MSBs were extracted or read properly
@@ -725,12 +725,12 @@ Done:
     Private Sub treeGPIB_AfterSelect_1(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles treeGPIB.AfterSelect
         Dim Sp As Integer 'Sp is the location of the comma before the GPIB Address
         Dim CtlrType As String
-        Dim Blank As String
+        Dim ModelText As String
         Dim Active As String
         Dim Sn1 As String
         Dim Devname As String
         Dim BDindex As Integer : Dim BDholder As Integer
-        Dim ichar As Integer : Dim Modvar As Integer : Dim Reminder As Integer
+        Dim ichar As Integer : Dim Modvar As Integer : Dim Remainder As Integer
         Dim devstr As String : devstr = e.Node.Text 'Retrieve the name of the selected Node
         If InStr(devstr, "My") Then 'Is the selected node "My Computer"?  Then index to proper row in gpibctlrarr
             txtProperties.Text = "GPIB.INI File Values" & Chr(13) & Chr(10)
@@ -744,18 +744,18 @@ Done:
                 Else
                     CtlrType = Strings.Left(CtlrType, 6)
                 End If
-                Blank = "         "
+                ModelText = "         "
                 AccessFuncs.Ibask(1, i, &H300, ichar)
                 ' These codes are the model values that SetDefaults writes at index 0 of
-                ' M_USB1_Defaults: &H8 for 488-USB1, &H102 for 488-USB2 and &H103 for 488-LPCI.
+                ' DefaultValues: &H8 for 488-USB1, &H102 for 488-USB2 and &H103 for 488-LPCI.
                 ' Any other value shows as blanks.
                 Select Case ichar
                     Case Is = &H8
-                        Blank = "488-USB,  "
+                        ModelText = "488-USB,  "
                     Case Is = &H102
-                        Blank = "488-USB2,"
+                        ModelText = "488-USB2,"
                     Case Is = &H103
-                        Blank = "488-LPCI,  "
+                        ModelText = "488-LPCI,  "
                 End Select
                 Sn1 = "       "
                 IbSn(i, 0, Sn1)
@@ -769,7 +769,7 @@ Done:
                 End If
                 ' Slots without a GPIB name, as ClearGPIBini leaves them, are not listed.
                 If InStr(CtlrType, "GPIB") Then
-                    txtProperties.Text = txtProperties.Text & "Ctlr = " & CtlrType & ", Model " & Blank & " S/N " & Sn1 & Active & Chr(13) & Chr(10)
+                    txtProperties.Text = txtProperties.Text & "Ctlr = " & CtlrType & ", Model " & ModelText & " S/N " & Sn1 & Active & Chr(13) & Chr(10)
                 End If
             Next
             cmdConfig.Enabled = False
@@ -818,9 +818,9 @@ Done:
             ' Then convert it back as needed to run the Ibwrt and Ibrd calls which use Addr.
             If psaddr > 99 Then
                 ' This reverses the encoding made in cmdFindLstn, so the two must change together.
-                ' Example: 504 gives Modvar 5 and Reminder 4, so addr = (4+96)*&H100 + 5 = &H6405.
-                Modvar = Math.DivRem(psaddr, 100, Reminder)
-                addr = (Reminder + 96) * &H100 + Modvar
+                ' Example: 504 gives Modvar 5 and Remainder 4, so addr = (4+96)*&H100 + 5 = &H6405.
+                Modvar = Math.DivRem(psaddr, 100, Remainder)
+                addr = (Remainder + 96) * &H100 + Modvar
             Else
                 addr = psaddr
             End If
@@ -850,9 +850,9 @@ Done:
     Private Sub cmdQuery(ByVal addr As Object, ByVal Outstring As Object)
         txtError.Visible = False
         'Send out the msg which asks for device name with the "?" and add linefeed
-        Dim Cnt As Short : Cnt = 2 'Cnt is for length of string of command send.
+        Dim Ftrmout As Short : Ftrmout = 2 'End mode for Send, as in the keyboard window
         ' BD is not a parameter, so the caller must set it to the controller slot before calling.
-        Send(BD, addr, Outstring, Cnt)
+        Send(BD, addr, Outstring, Ftrmout)
         If (GPIB32Funcs.ibsta And &H8000) Then   '&H8000 = system error
             Call gpiberr("Send error")
             txtError.Text = RetMsg
@@ -861,16 +861,16 @@ Done:
             Exit Sub 'Quit this module and don't go on
         Else
             Dim Loc As Integer
-            Cnt = 10   'IEEE Standards required fewest characters for a reply
-            Rdg = SPACE80S
-            Receive(BD, addr, Rdg, Cnt)  'Read from the device with current BD and out parameters addr and Cnt
+            Ftrmout = 10   'The read stops at a linefeed
+            Rdg = SPACE100S
+            Receive(BD, addr, Rdg, Ftrmout)  'Read from the device with current BD and out parameters addr and Ftrmout
             If (GPIB32Funcs.ibsta And &H8000) Then
                 Call gpiberr("Receive Error")
                 txtError.Text = RetMsg
                 txtError.Visible = True
                 Exit Sub
             Else 'No errors found attempting to query the instrument
-                ' Rdg starts as SPACE80S padding. The reply is cut at the first CR, or at the
+                ' Rdg starts as SPACE100S padding. The reply is cut at the first CR, or at the
                 ' first LF when there is no CR. With neither, Rdg keeps its trailing padding.
                 Loc = InStr(Rdg, Chr(13))
                 If Loc Then 'If there is a <CR>, take whats in front of it
@@ -886,7 +886,7 @@ Done:
     End Sub
     ''' <summary>
     ''' This writes the slot name "GPIB" &amp; BD and the serial, then 20 option pairs.
-    ''' DefaultFuncs(I) is the key and M_USB1_Defaults(I) its value, so both arrays must keep the
+    ''' DefaultFuncs(I) is the key and DefaultValues(I) its value, so both arrays must keep the
     ''' same order. An unknown model gets only the name and serial.
     ''' </summary>
     Private Sub SetDefaults(ByVal BD As Object, ByVal model As Object, ByVal Sn As Object)
@@ -920,30 +920,30 @@ Done:
         ' Key &H3E8 is the active flag, and every model writes 1 for it.
         DefaultFuncs(19) = &H3E8                  '&H3E8 = 1000 is Ctlr ON/OFF = 1
         If model = "488-USB1" Then
-            M_USB1_Defaults(0) = &H8 'This is the Model value for the USB1 card
-            M_USB1_Defaults(1) = 0       '&H300 = 768 is STYLE is sw controlled 1 style1
-            M_USB1_Defaults(2) = 0       '&H300 = 768 is STYLE2 is 0 ignores extra busy bits
-            M_USB1_Defaults(3) = &HD    ' &H8 = 13 is 10 uSec  skipped 4)
-            M_USB1_Defaults(4) = 1           '&HA = 10 EOS byte for LF 
-            M_USB1_Defaults(5) = 1         '&HB = 11 is EOT is one
-            M_USB1_Defaults(6) = 1    '&H4 = 4  skipped 5
-            M_USB1_Defaults(7) = &HA    '&HF = 15 is EOS value
-            M_USB1_Defaults(8) = 1         '&HC = 12 is Paging is none, 0
-            M_USB1_Defaults(9) = 2         'Link bus Address mode
-            M_USB1_Defaults(10) = 0   'sets the 488-USB.ini SAVE to none.  cruise control was ON which perpetually listening
-            M_USB1_Defaults(11) = 1        '&HD = 13 is EOS8 mode is 1
-            M_USB1_Defaults(12) = 0        '&HE =14 is BINARY is 0
-            M_USB1_Defaults(13) = 0        '&H12 = 18 is COMPARE8 is 0
-            M_USB1_Defaults(14) = 0        '&H17 = 23 is CROSSBAR is 0
-            M_USB1_Defaults(15) = 0        '&H13 = 19 is REGISTER 3 is 0
-            M_USB1_Defaults(16) = 0        '&H14 = 20 is DAVINITY is 0
-            M_USB1_Defaults(17) = &HB        '&H18 = 24 is STRBINWORD is 0
-            M_USB1_Defaults(18) = 1        '&H1A = 26 is HELP = 1
-            M_USB1_Defaults(19) = 1         '&H3E8 = 1000 is Ctlr ON/OFF = 1
+            DefaultValues(0) = &H8 'This is the Model value for the USB1 card
+            DefaultValues(1) = 0       '&H300 = 768 is STYLE is sw controlled 1 style1
+            DefaultValues(2) = 0       '&H300 = 768 is STYLE2 is 0 ignores extra busy bits
+            DefaultValues(3) = &HD    ' &H8 = 13 is 10 uSec  skipped 4)
+            DefaultValues(4) = 1           '&HA = 10 EOS byte for LF 
+            DefaultValues(5) = 1         '&HB = 11 is EOT is one
+            DefaultValues(6) = 1    '&H4 = 4  skipped 5
+            DefaultValues(7) = &HA    '&HF = 15 is EOS value
+            DefaultValues(8) = 1         '&HC = 12 is Paging is none, 0
+            DefaultValues(9) = 2         'Link bus Address mode
+            DefaultValues(10) = 0   'sets the 488-USB.ini SAVE to none.  cruise control was ON which perpetually listening
+            DefaultValues(11) = 1        '&HD = 13 is EOS8 mode is 1
+            DefaultValues(12) = 0        '&HE =14 is BINARY is 0
+            DefaultValues(13) = 0        '&H12 = 18 is COMPARE8 is 0
+            DefaultValues(14) = 0        '&H17 = 23 is CROSSBAR is 0
+            DefaultValues(15) = 0        '&H13 = 19 is REGISTER 3 is 0
+            DefaultValues(16) = 0        '&H14 = 20 is DAVINITY is 0
+            DefaultValues(17) = &HB        '&H18 = 24 is STRBINWORD is 0
+            DefaultValues(18) = 1        '&H1A = 26 is HELP = 1
+            DefaultValues(19) = 1         '&H3E8 = 1000 is Ctlr ON/OFF = 1
             ' The first failed write stops the loop and leaves the later keys unwritten. The
             ' callers check Ibsta after return.
             For I = 0 To 19
-                Ibconfig(1, BD, DefaultFuncs(I), M_USB1_Defaults(I))
+                Ibconfig(1, BD, DefaultFuncs(I), DefaultValues(I))
                 If (AccessFuncs.Ibsta And &H8000) Then
                     txtError.Text = "GPIB.INI write failed.  Restart Explorer"
                     txtError.Visible = True 'Turn on error text label
@@ -952,29 +952,29 @@ Done:
             Next
         ElseIf model = "488-USB2" Then ' This is the Model value for the AMCC card
             ' Only index 0, the model value, differs between the three branches.
-            M_USB1_Defaults(0) = &H102 'This is the Model value for the AMCC card
-            M_USB1_Defaults(1) = 0       '&H300 = 768 is STYLE is sw controlled 1 style1
-            M_USB1_Defaults(2) = 0       '&H300 = 768 is STYLE2 is 0 ignores extra busy bits
-            M_USB1_Defaults(3) = &HD    ' &H8 = 13 is 10 uSec  skipped 4)
-            M_USB1_Defaults(4) = 1           '&HA = 10 EOS byte for LF 
-            M_USB1_Defaults(5) = 1         '&HB = 11 is EOT is one
-            M_USB1_Defaults(6) = 1    '&H4 = 4  skipped 5
-            M_USB1_Defaults(7) = &HA    '&HF = 15 is EOS value
-            M_USB1_Defaults(8) = 1         '&HC = 12 is Paging is none, 0
-            M_USB1_Defaults(9) = 2         'Link bus Address mode
-            M_USB1_Defaults(10) = 0   'sets the 488-USB.ini SAVE to none.  cruise control was ON which perpetually listening
-            M_USB1_Defaults(11) = 1        '&HD = 13 is EOS8 mode is 1
-            M_USB1_Defaults(12) = 0        '&HE =14 is BINARY is 0
-            M_USB1_Defaults(13) = 0        '&H12 = 18 is COMPARE8 is 0
-            M_USB1_Defaults(14) = 0        '&H17 = 23 is CROSSBAR is 0
-            M_USB1_Defaults(15) = 0        '&H13 = 19 is REGISTER 3 is 0
-            M_USB1_Defaults(16) = 0        '&H14 = 20 is DAVINITY is 0
-            M_USB1_Defaults(17) = &HB        '&H18 = 24 is STRBINWORD is 0
-            M_USB1_Defaults(18) = 1        '&H1A = 26 is HELP = 1
-            M_USB1_Defaults(19) = 1         '&H3E8 = 1000 is Ctlr ON/OFF = 1
+            DefaultValues(0) = &H102 'This is the Model value for the AMCC card
+            DefaultValues(1) = 0       '&H300 = 768 is STYLE is sw controlled 1 style1
+            DefaultValues(2) = 0       '&H300 = 768 is STYLE2 is 0 ignores extra busy bits
+            DefaultValues(3) = &HD    ' &H8 = 13 is 10 uSec  skipped 4)
+            DefaultValues(4) = 1           '&HA = 10 EOS byte for LF 
+            DefaultValues(5) = 1         '&HB = 11 is EOT is one
+            DefaultValues(6) = 1    '&H4 = 4  skipped 5
+            DefaultValues(7) = &HA    '&HF = 15 is EOS value
+            DefaultValues(8) = 1         '&HC = 12 is Paging is none, 0
+            DefaultValues(9) = 2         'Link bus Address mode
+            DefaultValues(10) = 0   'sets the 488-USB.ini SAVE to none.  cruise control was ON which perpetually listening
+            DefaultValues(11) = 1        '&HD = 13 is EOS8 mode is 1
+            DefaultValues(12) = 0        '&HE =14 is BINARY is 0
+            DefaultValues(13) = 0        '&H12 = 18 is COMPARE8 is 0
+            DefaultValues(14) = 0        '&H17 = 23 is CROSSBAR is 0
+            DefaultValues(15) = 0        '&H13 = 19 is REGISTER 3 is 0
+            DefaultValues(16) = 0        '&H14 = 20 is DAVINITY is 0
+            DefaultValues(17) = &HB        '&H18 = 24 is STRBINWORD is 0
+            DefaultValues(18) = 1        '&H1A = 26 is HELP = 1
+            DefaultValues(19) = 1         '&H3E8 = 1000 is Ctlr ON/OFF = 1
 
             For I = 0 To 19
-                Ibconfig(1, BD, DefaultFuncs(I), M_USB1_Defaults(I))
+                Ibconfig(1, BD, DefaultFuncs(I), DefaultValues(I))
                 If (AccessFuncs.Ibsta And &H8000) Then
                     txtError.Text = "GPIB.INI write failed.  Restart Explorer"
                     txtError.Visible = True 'Turn on error text label
@@ -982,29 +982,29 @@ Done:
                 End If
             Next
         ElseIf model = "488-LPCI" Then 'Whatever the LANTAVIA 488-LPCI card is identified as
-            M_USB1_Defaults(0) = &H103 'This is the Model value for the LPCI card
-            M_USB1_Defaults(1) = 0       '&H300 = 768 is STYLE is sw controlled 1 style1
-            M_USB1_Defaults(2) = 0       '&H300 = 768 is STYLE2 is 0 ignores extra busy bits
-            M_USB1_Defaults(3) = &HD    ' &H8 = 13 is 10 uSec  skipped 4)
-            M_USB1_Defaults(4) = 1           '&HA = 10 EOS byte for LF 
-            M_USB1_Defaults(5) = 1         '&HB = 11 is EOT is one
-            M_USB1_Defaults(6) = 1    '&H4 = 4  skipped 5
-            M_USB1_Defaults(7) = &HA    '&HF = 15 is EOS value
-            M_USB1_Defaults(8) = 1         '&HC = 12 is Paging is none, 0
-            M_USB1_Defaults(9) = 2         'Link bus Address mode
-            M_USB1_Defaults(10) = 0   'sets the 488-USB.ini SAVE to none.  cruise control was ON which perpetually listening
-            M_USB1_Defaults(11) = 1        '&HD = 13 is EOS8 mode is 1
-            M_USB1_Defaults(12) = 0        '&HE =14 is BINARY is 0
-            M_USB1_Defaults(13) = 0        '&H12 = 18 is COMPARE8 is 0
-            M_USB1_Defaults(14) = 0        '&H17 = 23 is CROSSBAR is 0
-            M_USB1_Defaults(15) = 0        '&H13 = 19 is REGISTER 3 is 0
-            M_USB1_Defaults(16) = 0        '&H14 = 20 is DAVINITY is 0
-            M_USB1_Defaults(17) = &HB        '&H18 = 24 is STRBINWORD is 0
-            M_USB1_Defaults(18) = 1        '&H1A = 26 is HELP = 1
-            M_USB1_Defaults(19) = 1         '&H3E8 = 1000 is Ctlr ON/OFF = 1
+            DefaultValues(0) = &H103 'This is the Model value for the LPCI card
+            DefaultValues(1) = 0       '&H300 = 768 is STYLE is sw controlled 1 style1
+            DefaultValues(2) = 0       '&H300 = 768 is STYLE2 is 0 ignores extra busy bits
+            DefaultValues(3) = &HD    ' &H8 = 13 is 10 uSec  skipped 4)
+            DefaultValues(4) = 1           '&HA = 10 EOS byte for LF 
+            DefaultValues(5) = 1         '&HB = 11 is EOT is one
+            DefaultValues(6) = 1    '&H4 = 4  skipped 5
+            DefaultValues(7) = &HA    '&HF = 15 is EOS value
+            DefaultValues(8) = 1         '&HC = 12 is Paging is none, 0
+            DefaultValues(9) = 2         'Link bus Address mode
+            DefaultValues(10) = 0   'sets the 488-USB.ini SAVE to none.  cruise control was ON which perpetually listening
+            DefaultValues(11) = 1        '&HD = 13 is EOS8 mode is 1
+            DefaultValues(12) = 0        '&HE =14 is BINARY is 0
+            DefaultValues(13) = 0        '&H12 = 18 is COMPARE8 is 0
+            DefaultValues(14) = 0        '&H17 = 23 is CROSSBAR is 0
+            DefaultValues(15) = 0        '&H13 = 19 is REGISTER 3 is 0
+            DefaultValues(16) = 0        '&H14 = 20 is DAVINITY is 0
+            DefaultValues(17) = &HB        '&H18 = 24 is STRBINWORD is 0
+            DefaultValues(18) = 1        '&H1A = 26 is HELP = 1
+            DefaultValues(19) = 1         '&H3E8 = 1000 is Ctlr ON/OFF = 1
 
             For I = 0 To 19
-                Ibconfig(1, BD, DefaultFuncs(I), M_USB1_Defaults(I))
+                Ibconfig(1, BD, DefaultFuncs(I), DefaultValues(I))
                 If (AccessFuncs.Ibsta And &H8000) Then
                     txtError.Text = "GPIB.INI write failed.  Restart Explorer"
                     txtError.Visible = True 'Turn on error text label

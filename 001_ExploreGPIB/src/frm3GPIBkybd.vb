@@ -10,7 +10,7 @@ Imports system.math
 Public Class frm3GPIBkybd
     Inherits System.Windows.Forms.Form
 
-    Dim CmdStr, SPACE80S As String
+    Dim CmdStr, SPACE100S As String
     Dim OutFlag As Short
 
     Public NL As String
@@ -333,13 +333,13 @@ EndCmd:
         For temp1st = 0 To ibcnt - 1
             If Devlist(temp1st) > &H6000 Then
                 ' A value above &H6000 carries a secondary address. The high byte is the secondary
-                ' plus 96 and the low byte is the primary, so pad gets the high byte and sad the
+                ' plus 96 and the low byte is the primary, so sad gets the high byte and pad the
                 ' low byte here.
-                pad = Int(Devlist(temp1st) / 256)
-                sad = Devlist(temp1st) - pad * 256
+                sad = Int(Devlist(temp1st) / 256)
+                pad = Devlist(temp1st) - sad * 256
                 ' This converts to the typed form primary*100 + secondary. Example: &H6205 (25093)
-                ' gives pad 98 and sad 5, so pollsad = 5*100 + (98-96) = 502.
-                pollsad = sad * 100 + (pad - 96)
+                ' gives sad 98 and pad 5, so pollsad = 5*100 + (98-96) = 502.
+                pollsad = pad * 100 + (sad - 96)
                 devicelist = devicelist & Str(pollsad) & " "
                 Devpslist(temp1st) = pollsad
                 If temp1st = 0 Then
@@ -348,7 +348,7 @@ EndCmd:
                     FoundFlg = 1
                 End If
             Else
-                sad = Devlist(temp1st)
+                pad = Devlist(temp1st)
                 devicelist = devicelist & Str(Devlist(temp1st)) & " "
                 Devpslist(temp1st) = Devlist(temp1st)
                 If temp1st = 0 Then
@@ -374,7 +374,7 @@ EndCmd:
             Case 1
                 txtResults.Text = "FindLstn: Found" & Str(ibcnt) & " device at address = " & devicelist
                 If ud Then Call ibonl(ud, 0)
-                ud = ibdev(BD, sad, pad, vtmo, 1, eos, ud)
+                ud = ibdev(BD, pad, sad, vtmo, 1, eos, ud)
             Case 0
                 Beep()
                 txtResults.Text = "FindLstn: No devices found"
@@ -557,7 +557,7 @@ EndRQS:
         End If
         'This command receives data back from the back instrument and terminates
         'reception when the eos character is encountered.
-        Msgret = SPACE80S
+        Msgret = SPACE100S
         Call Receive(BD, addr, Msgret, Ftrmout)
         If (ibsta And &H8000) Then
             Call gpiberr("Receive Error")
@@ -864,7 +864,7 @@ EndTrig:
         cmdCLS.Enabled = False
         frmTimeout.Enabled = False
         ' Receive is given this 100-space string as its buffer.
-        SPACE80S = Space(100)
+        SPACE100S = Space(100)
         NL = vbCrLf
         txtRev.Text = "Revised S5" & frm1Explore.Revdate
         txtError.Text = ""
@@ -1023,7 +1023,7 @@ EndTrig:
     End Sub
 	
 	Private Sub Timer1_Tick(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Timer1.Tick
-        Dim ByteCount As Short
+        Dim Ftrmout As Short
         Dim OUTSTR As String
         ' This timer runs every 250 ms. With both loops off it only hides the count and resets
         ' LpCount.
@@ -1048,8 +1048,8 @@ EndTrig:
                     OUTSTR = OUTSTR & Chr(10)
                 End If
                 'This command sends the byte count to the first EOI
-                ByteCount = 2
-                Call Send(BD, addr, OUTSTR, ByteCount)
+                Ftrmout = 2
+                Call Send(BD, addr, OUTSTR, Ftrmout)
                 If (ibsta And &H8000) Then
                     Call gpiberr("Send error")
                     txtError.Text = RetMsg
@@ -1076,8 +1076,8 @@ EndTrig:
                     OUTSTR = OUTSTR & Chr(10)
                 End If
                 'This command sends the byte count to the first EOI
-                ByteCount = 2
-                Call Send(BD, addr, OUTSTR, ByteCount)
+                Ftrmout = 2
+                Call Send(BD, addr, OUTSTR, Ftrmout)
                 If (ibsta And &H8000) Then
                     Call gpiberr("Send error")
                     txtError.Text = RetMsg
