@@ -36,18 +36,11 @@ namespace vc_demo {
 		private System.ComponentModel.IContainer components;
 
 		public Form1() {
-			string m_vbRevisionDate = "";
-			string sCommand = "";
-			string sResults = "";
 			bool InitSuccess =  false;
 
 			try {
 				InitializeComponent();
 
-				m_vbRevisionDate = "Revised 05-02-2007";
-
-				sCommand= "";
-				sResults = "";
 				this.txtError.Text = "";
 				this.txtResults.Text = "";
 
@@ -92,10 +85,10 @@ namespace vc_demo {
 			}
 		}
 		private unsafe void cmdIFC_Click(System.Object sender, System.EventArgs e) {
-			Module1.SendIFC(Module1.bo);
+			Module1.SendIFC(Module1.board);
 			// Only the ERR bit of the status word decides success. Other bits may be set on a good
 			// call.
-			if ((int)(*Module1.__imp_ibsta & Module1.ERR) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.ERR) != 0) {
 				gpiberr("Send error");
 			}
 			else {
@@ -106,34 +99,33 @@ namespace vc_demo {
 		}
 		private unsafe void cmdDevClr_Click(System.Object sender, System.EventArgs e) {
 
-			Module1.DevClear(Module1.bo,Module1.bl);
-			if ((int)(*Module1.__imp_ibsta & Module1.ERR) != 0) {
+			Module1.DevClear(Module1.board,Module1.addr);
+			if ((*Module1.__imp_ibsta & Module1.ERR) != 0) {
 				this.txtResults.Text = "DevClr Error";
 				gpiberr("DevClr error");
 			}
 			else {
 				this.txtError.Visible = false;
-				this.txtResults.Text = "Selected Device Clear sent to device " + Module1.bk;
+				this.txtResults.Text = "Selected Device Clear sent to device " + Module1.device;
 			}
 
 		}
 		private unsafe void cmdTrig_Click(System.Object sender, System.EventArgs e) {
 
-			Module1.Trigger(Module1.bo,Module1.bl);
-			if ((int)(*Module1.__imp_ibsta & Module1.ERR) != 0) {
+			Module1.Trigger(Module1.board,Module1.addr);
+			if ((*Module1.__imp_ibsta & Module1.ERR) != 0) {
 				this.txtResults.Text = "DevTrigger Error";
 				gpiberr("Send error");
 			}
 			else {
 				this.txtError.Visible = false;
-				this.txtResults.Text = "Device Trigger (GET) sent to device" + Module1.bk;
+				this.txtResults.Text = "Device Trigger (GET) sent to device" + Module1.device;
 			}
 		}
 		private void cmdExit_Click(System.Object sender, System.EventArgs e) {
 			this.Close();
 		}
 		private unsafe void cmdSend_Click(System.Object sender, System.EventArgs e) {
-			bool tAuto = true;
 			string sCommand = null;
 			int i;
 			i = 0;
@@ -141,7 +133,7 @@ namespace vc_demo {
 			this.txtResults.Text = "";
 			sCommand = this.txtCmd.Text;
 			// CR is added to the text itself. LF is not appended to the string here.
-			if (this.ckCR.Checked == tAuto) {
+			if (this.ckCR.Checked) {
 				sCommand = sCommand + '\r';
 			}
 			int ResultLength;
@@ -153,7 +145,7 @@ namespace vc_demo {
 			IntPtr buffer_ptr = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(sCommand);
 			tResultArray = (sbyte *)buffer_ptr.ToPointer();
 
-			if (this.ckLF.Checked == tAuto) {
+			if (this.ckLF.Checked) {
 				EOTMode = Module1.NLend;
 			}
 			else {
@@ -163,11 +155,11 @@ namespace vc_demo {
 			// The byte count is the string length, CR included. For example, "*IDN?" with CR
 			// checked sends 6 bytes. This count is right only while each character maps to one
 			// ANSI byte.
-			Module1.Send(Module1.bo,Module1.bl,tResultArray,sCommand.Length, EOTMode);
+			Module1.Send(Module1.board,Module1.addr,tResultArray,sCommand.Length, EOTMode);
 			// The buffer is freed before the status is read, because the status word holds the
 			// result of the send, not of the free.
 			System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer_ptr);
-			if ((int)(*Module1.__imp_ibsta & Module1.ERR) != 0 ) { 
+			if ((*Module1.__imp_ibsta & Module1.ERR) != 0 ) { 
 				gpiberr("Send error");
 			}
 			else {
@@ -201,9 +193,9 @@ namespace vc_demo {
 			}
 		}
 		private unsafe void cmdInitialize_Click(System.Object sender, System.EventArgs e) {
-			Module1.bo = 0;
-			Module1.SendIFC(Module1.bo);
-			if ((int)(*Module1.__imp_ibsta & Module1.ERR) != 0) {
+			Module1.board = 0;
+			Module1.SendIFC(Module1.board);
+			if ((*Module1.__imp_ibsta & Module1.ERR) != 0) {
 				gpiberr("Initialize error");
 			}
 			else {
@@ -220,9 +212,9 @@ namespace vc_demo {
 				this.txtResults.Text = "Enter a device address from 0 to 30";
 				return;
 			}
-			Module1.bl = (short)address;
-			Module1.bk = address;
-			this.txtResults.Text = "Device address set to " + Module1.bk;
+			Module1.addr = (short)address;
+			Module1.device = address;
+			this.txtResults.Text = "Device address set to " + Module1.device;
 			this.cmdSend.Enabled = true;
 			this.cmdRead.Enabled = true;
 			this.cmdSpoll.Enabled = true;
@@ -233,8 +225,8 @@ namespace vc_demo {
 		}
 		private unsafe void cmdRead_Click(System.Object sender, System.EventArgs e) {
 			sbyte* reply = stackalloc sbyte[256];
-			Module1.Receive(Module1.bo, Module1.bl, reply, 256, Module1.STOPend);
-			if ((int)(*Module1.__imp_ibsta & Module1.ERR) != 0) {
+			Module1.Receive(Module1.board, Module1.addr, reply, 256, Module1.STOPend);
+			if ((*Module1.__imp_ibsta & Module1.ERR) != 0) {
 				gpiberr("Read error");
 			}
 			else {
@@ -244,13 +236,13 @@ namespace vc_demo {
 		}
 		private unsafe void cmdSpoll_Click(System.Object sender, System.EventArgs e) {
 			short response = 0;
-			Module1.ReadStatusByte(Module1.bo, Module1.bl, &response);
-			if ((int)(*Module1.__imp_ibsta & Module1.ERR) != 0) {
+			Module1.ReadStatusByte(Module1.board, Module1.addr, &response);
+			if ((*Module1.__imp_ibsta & Module1.ERR) != 0) {
 				gpiberr("Serial Poll error");
 			}
 			else {
 				this.txtError.Visible = false;
-				this.txtResults.Text = "Serial poll response for device " + Module1.bk + " = " + response;
+				this.txtResults.Text = "Serial poll response for device " + Module1.device + " = " + response;
 			}
 		}
 		private unsafe void cmdFindLstn_Click(System.Object sender, System.EventArgs e) {
@@ -260,8 +252,8 @@ namespace vc_demo {
 				addresses[i] = (short)(i + 1);
 			}
 			addresses[30] = -1;
-			Module1.FindLstn(Module1.bo, addresses, listeners, 31);
-			if ((int)(*Module1.__imp_ibsta & Module1.ERR) != 0) {
+			Module1.FindLstn(Module1.board, addresses, listeners, 31);
+			if ((*Module1.__imp_ibsta & Module1.ERR) != 0) {
 				gpiberr("FindLstn error");
 				return;
 			}
@@ -292,14 +284,14 @@ namespace vc_demo {
 				sCommand = sCommand + '\r';
 			}
 			IntPtr buffer_ptr = System.Runtime.InteropServices.Marshal.StringToHGlobalAnsi(sCommand);
-			Module1.Send(Module1.bo, Module1.bl, (sbyte*)buffer_ptr.ToPointer(), sCommand.Length, this.ckLF.Checked ? Module1.NLend : Module1.DABend);
+			Module1.Send(Module1.board, Module1.addr, (sbyte*)buffer_ptr.ToPointer(), sCommand.Length, this.ckLF.Checked ? Module1.NLend : Module1.DABend);
 			System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer_ptr);
-			if ((int)(*Module1.__imp_ibsta & Module1.ERR) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.ERR) != 0) {
 				gpiberr("Send error");
 			}
 			else {
 				this.txtError.Visible = false;
-				this.txtResults.Text = sCommand.TrimEnd('\r') + " sent to device " + Module1.bk;
+				this.txtResults.Text = sCommand.TrimEnd('\r') + " sent to device " + Module1.device;
 			}
 		}
 		/// <summary>
@@ -315,53 +307,53 @@ namespace vc_demo {
 			Msg = Msg + ",  GPIB32Funcs.ibsta = &d" + *Module1.__imp_ibsta + " <";
 			BS = "";
 
-			if ((int)(*Module1.__imp_ibsta & Module1.ERR) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.ERR) != 0) {
 				BS = BS + "ERR ";
 			}
 
-			if ((int)(*Module1.__imp_ibsta & Module1.TIMO) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.TIMO) != 0) {
 				BS = BS + "TIMO ";
 			}
-			if ((int)(*Module1.__imp_ibsta & Module1.END) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.END) != 0) {
 				BS = BS + "END ";
 			}
-			if ((int)(*Module1.__imp_ibsta & Module1.SRQI) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.SRQI) != 0) {
 				BS = BS + "SRQI ";
 			}
-			if ((int)(*Module1.__imp_ibsta & Module1.RQS) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.RQS) != 0) {
 				BS = BS + "RQS ";
 			}
-			if ((int)(*Module1.__imp_ibsta & Module1.SPOLL) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.SPOLL) != 0) {
 				BS = BS + "SPOLL ";
 			}
-			if ((int)(*Module1.__imp_ibsta & Module1.EVENT) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.EVENT) != 0) {
 				BS = BS + "EVENT ";
 			}
-			if ((int)(*Module1.__imp_ibsta & Module1.CMPL) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.CMPL) != 0) {
 				BS = BS + "CMPL ";
 			}
-			if ((int)(*Module1.__imp_ibsta & Module1.LOK) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.LOK) != 0) {
 				BS = BS + "LOK ";
 			}
-			if ((int)(*Module1.__imp_ibsta & Module1.REM) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.REM) != 0) {
 				BS = BS + "REM ";
 			}
-			if ((int)(*Module1.__imp_ibsta & Module1.CIC) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.CIC) != 0) {
 				BS = BS + "CIC ";
 			}
-			if ((int)(*Module1.__imp_ibsta & Module1.ATN) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.ATN) != 0) {
 				BS = BS + "ATN ";
 			}
-			if ((int)(*Module1.__imp_ibsta & Module1.TACS) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.TACS) != 0) {
 				BS = BS + "TACS ";
 			}
-			if ((int)(*Module1.__imp_ibsta & Module1.LACS) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.LACS) != 0) {
 				BS = BS + "LACS ";
 			}
-			if ((int)(*Module1.__imp_ibsta & Module1.DTAS) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.DTAS) != 0) {
 				BS = BS + "DTAS ";
 			}
-			if ((int)(*Module1.__imp_ibsta & Module1.DCAS) != 0) {
+			if ((*Module1.__imp_ibsta & Module1.DCAS) != 0) {
 				BS = BS + "DCAS ";
 			}
 

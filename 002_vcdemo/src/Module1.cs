@@ -8,9 +8,9 @@ namespace vc_demo {
 	/// </summary>
 	public static unsafe class Module1 {
 		/// <summary>The board, the device address passed to the driver, and the address shown in messages.</summary>
-		public static int bo;
-		public static short bl;
-		public static int bk;
+		public static int board;
+		public static short addr;
+		public static int device;
 
 		public const int ERR = 0x8000, TIMO = 0x4000, END = 0x2000, SRQI = 0x1000, RQS = 0x800, SPOLL = 0x400,
 			EVENT = 0x200, CMPL = 0x100, LOK = 0x80, REM = 0x40, CIC = 0x20, ATN = 0x10, TACS = 0x8, LACS = 0x4,

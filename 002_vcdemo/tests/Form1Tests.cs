@@ -66,7 +66,7 @@ public unsafe class Form1Tests : IDisposable {
 		Assert.False(form.cmdSend.Enabled);
 		form.txtAddr.Text = "9";
 		form.cmdSet.PerformClick();
-		Assert.Equal((short)9, Module1.bl);
+		Assert.Equal((short)9, Module1.addr);
 		Assert.True(form.cmdSend.Enabled && form.cmdRead.Enabled && form.cmdSpoll.Enabled && form.cmdDevClr.Enabled
 			&& form.cmdTrig.Enabled && form.cmdRST.Enabled && form.cmdCLS.Enabled);
 	}
